@@ -228,4 +228,38 @@ starea:
             Return False
         End If
     End Function
+    ''' <summary>
+    ''' Drops every character of strDelimiters from strText, e.g. "AB-12 3" with "- " gives "AB123".
+    ''' </summary>
+    Public Function RemoveDelimiters(ByVal strText As String, ByVal strDelimiters As String) As String
+        Dim strResult As String = strText & ""
+        For Each chrDelimiter As Char In strDelimiters
+            strResult = strResult.Replace(chrDelimiter, "")
+        Next
+        Return strResult
+    End Function
+    ''' <summary>
+    ''' Keyed one-way encoding that trial data and software IDs are compared by: each character
+    ''' mixes the key, its position and every character before it, and comes out as a letter or
+    ''' digit, so the result is as long as the text and never holds ";" or a line break.
+    ''' </summary>
+    Public Function AnjuanRang(ByVal strText As String, ByVal intKey As Integer, ByVal blnEncode As Boolean) As String
+        Const ENCODE_CHARS As String = "0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz"
+        Dim lngHash As Long = intKey * 7919 + 104729
+        Dim strResult As String = ""
+        For intA = 1 To Len(strText)
+            lngHash = (lngHash * 131 + AscW(Mid(strText, intA, 1)) * 17 + intA) Mod 1000003
+            strResult = strResult & ENCODE_CHARS.Chars(lngHash Mod 62)
+        Next
+        Return strResult
+    End Function
+    ''' <summary>
+    ''' The 20-character serial of a company name on the machine with this software ID. The text is
+    ''' encoded twice, the second time backwards, so that each character of the serial depends
+    ''' on the whole name and ID.
+    ''' </summary>
+    Public Function KuaBuayHiao(ByVal strCoName As String, ByVal strSID As String) As String
+        Dim strSource As String = CheckString(strCoName & strSID, 20, "0"c, POST_RIGHT)
+        Return Left(AnjuanRang(StrReverse(AnjuanRang(strSource, 2, True)), 4, True), 20)
+    End Function
 End Module
