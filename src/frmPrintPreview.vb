@@ -70,7 +70,7 @@ Public Class frmPrintPreview
     End Sub
 
     ''' <summary>
-    ''' Draws the fields with k pixels to the twip, the cheque's corner at (x0, y0).
+    ''' Draws the fields with k page units to the twip, the cheque's corner at (x0, y0).
     ''' </summary>
     Private Sub DrawCheque(ByVal g As Graphics, ByVal k As Single, ByVal x0 As Single, ByVal y0 As Single)
         Dim strAmount As String = frmMain.txtAmount.Text
@@ -112,15 +112,19 @@ Public Class frmPrintPreview
 
     Private Function FieldFont(ByVal strFont As String, ByVal k As Single) As Font
         ' A point is 20 twips.
-        Return New Font(CStr(BankField(strFont & "Font")), CSng(BankField(strFont & "FontSize") * 20 * k), CType(BankField(strFont & "FontStyle"), FontStyle), GraphicsUnit.Pixel)
+        Return New Font(CStr(BankField(strFont & "Font")), CSng(BankField(strFont & "FontSize") * 20 * k), CType(BankField(strFont & "FontStyle"), FontStyle), GraphicsUnit.World)
     End Function
 
     ''' <summary>
-    ''' Draws text at the Left/Top of strPlace, cut at its Width, in the font of strFont.
+    ''' Draws text at the Left/Top of strPlace in the font of strFont, cut to the place's Width.
+    ''' The text is cut here because Mono's printing ignores layout rectangles and clipping.
     ''' </summary>
     Private Sub DrawField(ByVal g As Graphics, ByVal k As Single, ByVal x0 As Single, ByVal y0 As Single, ByVal strPlace As String, ByVal strFont As String, ByVal strText As String)
         Dim fntField As Font = FieldFont(strFont, k)
-        g.DrawString(strText, fntField, Brushes.Black, New RectangleF(x0 + BankField(strPlace & "Left") * k, y0 + BankField(strPlace & "Top") * k, BankField(strPlace & "Width") * k, fntField.Size * 2), New StringFormat(StringFormatFlags.NoWrap))
+        Do While strText <> "" AndAlso g.MeasureString(strText, fntField).Width > BankField(strPlace & "Width") * k
+            strText = strText.Substring(0, strText.Length - 1)
+        Loop
+        g.DrawString(strText, fntField, Brushes.Black, x0 + BankField(strPlace & "Left") * k, y0 + BankField(strPlace & "Top") * k)
     End Sub
 
     ''' <summary>
@@ -217,8 +221,8 @@ ERROR_EXIT:
     End Sub
 
     Private Sub PrintCheque_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrintCheque.PrintPage
-        e.Graphics.PageUnit = GraphicsUnit.Pixel
-        Dim k As Single = e.Graphics.DpiX / 1440
+        ' The page is in hundredths of an inch.
+        Dim k As Single = 100 / 1440
         DrawCheque(e.Graphics, k, BankField("ChequeLeft") * k, BankField("ChequeTop") * k)
     End Sub
 
