@@ -1,4 +1,3 @@
-Imports System.Drawing
 Imports System.Reflection
 Imports Microsoft.Win32
 Imports App = ezyCheque_Lite_Edition_2
@@ -27,17 +26,24 @@ Friend Module Ui
         End Get
     End Property
 
+    Public ReadOnly Property WinDir As String
+        Get
+            Return Environment.GetEnvironmentVariable("WINDIR")
+        End Get
+    End Property
+
     Public Sub StartWatching()
         Watcher.Start()
     End Sub
 
-    ''' <summary>Runs act on the form named strForm once it shows.</summary>
+    ''' <summary>Runs act on the form named strForm (or of that class) once it shows.</summary>
     Public Sub WhenShown(ByVal strForm As String, ByVal act As Action(Of Form))
         OnShown(strForm) = act
     End Sub
 
     Private Sub Watcher_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watcher.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            Dim strKey As String = If(OnShown.ContainsKey(f.Name), f.Name, f.GetType().Name)
             If f.GetType().Name = "MessageBoxForm" Then
                 If Answered.Add(f) Then
                     Messages.Add(Field(f, "msgbox_text"))
@@ -52,17 +58,37 @@ Friend Module Ui
                         f.DialogResult = DialogResult.Cancel
                     End If
                 End If
-            ElseIf OnShown.ContainsKey(f.Name) AndAlso f.Visible Then
-                Dim act As Action(Of Form) = OnShown(f.Name)
-                OnShown.Remove(f.Name)
-                act(f)
+            ElseIf f.Visible AndAlso OnShown.ContainsKey(strKey) Then
+                Dim act As Action(Of Form) = OnShown(strKey)
+                OnShown.Remove(strKey)
+                ' Run from the message loop, not inside this tick, so that its own dialogs get answered.
+                f.BeginInvoke(act, f)
             End If
         Next
     End Sub
 
-    Private Function Field(ByVal o As Object, ByVal strName As String) As Object
-        Return o.GetType().GetField(strName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(o)
+    ''' <summary>A private field of o's class or of a class it derives from.</summary>
+    Public Function Field(ByVal o As Object, ByVal strName As String) As Object
+        Dim t As Type = o.GetType()
+        Do While t.GetField(strName, BindingFlags.Instance Or BindingFlags.NonPublic) Is Nothing
+            t = t.BaseType
+        Loop
+        Return t.GetField(strName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(o)
     End Function
+
+    ''' <summary>Answers the next file dialog with strPath, typed in and opened.</summary>
+    Public Sub ChooseFile(ByVal strPath As String)
+        WhenShown("DialogForm", Sub(f)
+                                    Dim dialog As Object = Field(f, "owner")
+                                    CType(Field(dialog, "fileNameComboBox"), ComboBox).Text = strPath
+                                    CType(Field(dialog, "openSaveButton"), Button).PerformClick()
+                                End Sub)
+    End Sub
+
+    ''' <summary>Clicks a control that has no click method of its own, such as a picture.</summary>
+    Public Sub Click(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+    End Sub
 
     ''' <summary>Pumps the message loop until cond holds; fails after the timeout.</summary>
     Public Sub WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal intSeconds As Integer = 20)
@@ -95,11 +121,30 @@ Friend Module Ui
         Pump()
     End Sub
 
-    ''' <summary>One row's columns from the program's database, through its own connection.</summary>
-    Public Function Query(ByVal strSQL As String) As List(Of Object())
+    ''' <summary>Closes the main form with Exit and starts the program again.</summary>
+    Public Sub Restart()
+        Forms.frmMain.cmdExit.PerformClick()
+        Pump()
+        StartProgram()
+    End Sub
+
+    Public Function NewCommand(ByVal db As ADODB.Connection, ByVal strSQL As String, ByVal Values() As Object) As ADODB.Command
+        Dim cmd As New ADODB.Command With {.ActiveConnection = db, .CommandText = strSQL}
+        For Each Value As Object In Values
+            cmd.Parameters.Append(cmd.CreateParameter(, , , , Value))
+        Next
+        Return cmd
+    End Function
+
+    ''' <summary>Runs SQL on the program's database, values bound to its ? marks.</summary>
+    Public Sub Execute(ByVal strSQL As String, ByVal ParamArray Values() As Object)
+        NewCommand(App.ChequeDB, strSQL, Values).Execute()
+    End Sub
+
+    Public Function Query(ByVal strSQL As String, ByVal ParamArray Values() As Object) As List(Of Object())
         Dim rs As New ADODB.Recordset
         Dim rows As New List(Of Object())
-        rs.Open(strSQL, App.ChequeDB)
+        rs.Open(NewCommand(App.ChequeDB, strSQL, Values))
         Do While Not rs.EOF
             rows.Add(Enumerable.Range(0, rs.Fields.Count).Select(Function(i) rs.Fields(i).Value).ToArray())
             rs.MoveNext()
@@ -107,13 +152,22 @@ Friend Module Ui
         Return rows
     End Function
 
-    Public Function Scalar(ByVal strSQL As String) As Object
-        Return Query(strSQL)(0)(0)
+    Public Function Scalar(ByVal strSQL As String, ByVal ParamArray Values() As Object) As Object
+        Return Query(strSQL, Values)(0)(0)
+    End Function
+
+    ''' <summary>A picture file of the given size in the test's home.</summary>
+    Public Function NewPicture(ByVal strName As String, ByVal intWidth As Integer, ByVal intHeight As Integer) As String
+        Dim strPath As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), strName)
+        Using bmp As New Drawing.Bitmap(intWidth, intHeight)
+            bmp.Save(strPath, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Return strPath
     End Function
 
     ''' <summary>
-    ''' Goes through the Getting Started wizard with a company and one or two banks, as codes and
-    ''' names, to its Finish page, then Finish: the main form shows.
+    ''' Goes through the Getting Started wizard with a company and one or two banks, by code, to
+    ''' its Finish page, then Finish: the main form shows and its first-use prompt is cancelled.
     ''' </summary>
     Public Sub FinishWizard(ByVal strCoName As String, ByVal ParamArray strBanks() As String)
         InstallKey(1)
@@ -131,7 +185,7 @@ Friend Module Ui
             wiz.txtChequeNo.Text = "1000"
             wiz.btnNext.PerformClick()
         Next
-        Assert.That(wiz.panFinish.Visible, "finish page: " & String.Join(" | ", Messages))
+        Assert.IsTrue(wiz.panFinish.Visible, "finish page: " & String.Join(" | ", Messages))
         wiz.btnFinish.PerformClick()
         WaitFor(Function() Forms.frmMain.Visible)
         Pump()
@@ -150,7 +204,6 @@ Public MustInherit Class ProgramTest
         Catch
             ' No database was open.
         End Try
-        App.ChequeDB = Nothing
         Dim strDB As String = IO.Path.Combine(Application.StartupPath, "chequedb.mdb")
         IO.File.Delete(strDB)
         Dim p As Process = Process.Start(New ProcessStartInfo("sqlite3", """" & strDB & """ "".read chequedb.sql""") With {.UseShellExecute = False, .WorkingDirectory = TestContext.CurrentContext.TestDirectory})
@@ -159,14 +212,13 @@ Public MustInherit Class ProgramTest
         ' deletion removed.
         Registry.LocalMachine.DeleteSubKeyTree(KEY_PATH, False)
         Registry.CurrentUser.DeleteSubKeyTree(SETTINGS_PATH, False)
-        IO.File.Delete(Environment.GetEnvironmentVariable("WINDIR") & "/ecconfig.dll")
+        IO.File.Delete(WinDir & "/ecconfig.dll")
         Messages.Clear()
         Answers.Clear()
     End Sub
 
     <TearDown>
     Public Sub CloseAll()
-        TestContext.Out.WriteLine("MSGS: " & String.Join(" | ", Messages))
         For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
             f.Close()
         Next

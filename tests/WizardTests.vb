@@ -13,7 +13,7 @@ Public Class WizardTests
         Dim key As RegistryKey = Registry.LocalMachine.OpenSubKey(KEY_PATH)
         Assert.AreEqual(0, key.GetValue("App"))
         Assert.AreEqual("F", key.GetValue("Cached Code"))
-        Assert.IsTrue(IO.File.Exists(Environment.GetEnvironmentVariable("WINDIR") & "/ecconfig.dll"))
+        Assert.IsTrue(IO.File.Exists(WinDir & "/ecconfig.dll"))
         Assert.AreEqual("Acme Trading", Forms.frmMain.lblCoName.Text)
         StringAssert.StartsWith("This is your first time", Messages.Last())
     End Sub

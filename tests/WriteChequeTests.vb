@@ -17,7 +17,7 @@ Public Class WriteChequeTests
                     Return strPdf IsNot Nothing AndAlso New IO.FileInfo(strPdf).Length > 0
                 End Function, 60)
         Pump(1000)
-        Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & strPdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & strPdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim strText As String = p.StandardOutput.ReadToEnd()
         p.WaitForExit()
         Return System.Text.RegularExpressions.Regex.Replace(strText, "\s+", " ")
@@ -39,7 +39,57 @@ Public Class WriteChequeTests
         Assert.AreEqual("1001", Scalar("SELECT ChequeRunNo FROM BankDetails"))
         Assert.AreEqual("1002", main.txtChequeNo.Text)
         Assert.AreEqual("G", Registry.LocalMachine.OpenSubKey(KEY_PATH).GetValue("Cached Code"))
-        StringAssert.EndsWith(";" & App.AnjuanRang("1", 5, True), IO.File.ReadAllLines(Environment.GetEnvironmentVariable("WINDIR") & "/ecconfig.dll")(0))
+        StringAssert.EndsWith(";" & App.AnjuanRang("1", 5, True), IO.File.ReadAllLines(WinDir & "/ecconfig.dll")(0))
         Assert.AreEqual("", main.txtAmount.Text)
+    End Sub
+    <Test>
+    Public Sub AmountInWordsInBothLanguages()
+        Dim preview As App.frmPrintPreview = Forms.frmPrintPreview
+        Dim cases As String(,) = {
+            {"1,250.50", "English", "ONE THOUSAND TWO HUNDRED FIFTY AND CENTS FIFTY ONLY"},
+            {"100.00", "English", "ONE HUNDRED ONLY"},
+            {"21.05", "English", "TWENTY ONE AND CENTS FIVE ONLY"},
+            {"999,999,999,999.99", "English", "NINE HUNDRED NINETY NINE BILLION NINE HUNDRED NINETY NINE MILLION NINE HUNDRED NINETY NINE THOUSAND NINE HUNDRED NINETY NINE AND CENTS NINETY NINE ONLY"},
+            {"1,250.50", "B. Malaysia", "SATU RIBU DUA RATUS LIMA PULUH DAN SEN LIMA PULUH SAHAJA"},
+            {"100.00", "B. Malaysia", "SERATUS SAHAJA"},
+            {"11.00", "B. Malaysia", "SEBELAS SAHAJA"},
+            {"15.00", "B. Malaysia", "LIMA BELAS SAHAJA"},
+            {"1,000.00", "B. Malaysia", "SERIBU SAHAJA"},
+            {"2,000,000.00", "B. Malaysia", "DUA JUTA SAHAJA"},
+            {"3,000,000,000.00", "B. Malaysia", "TIGA BILION SAHAJA"}}
+        For i As Integer = 0 To cases.GetUpperBound(0)
+            Assert.AreEqual(cases(i, 2), preview.AmountInWords(cases(i, 0), cases(i, 1), "UPPER CASE"), cases(i, 0))
+        Next
+        Assert.AreEqual("Twenty One And Cents Five Only", preview.AmountInWords("21.05", "English", "Title Case"))
+    End Sub
+
+    <Test>
+    Public Sub PrintsBoxedDateAndSecuredAmount()
+        FinishWizard("Acme Trading", "MBB")
+        Execute("UPDATE BankDetails SET DateType = ?, SecureStyle = ?, SecureChar = ?, AmountWidth = ?", 1, 1, "*", 4000)
+        Forms.frmMain.cboRecipient.Text = "Ali Enterprise"
+        Forms.frmMain.txtAmount.Text = "1,250.50"
+        Dim strPage As String = WriteAndPrint()
+        StringAssert.Contains("**********1,250.50", strPage)
+        StringAssert.Contains(Format(Today, "ddMMyyyy"), strPage.Replace(" ", ""))
+        StringAssert.DoesNotContain(Format(Today, "dd MMM yyyy"), strPage)
+    End Sub
+
+    <Test>
+    Public Sub PrintToMissingPrinterSavesNothing()
+        FinishWizard("Acme Trading", "MBB")
+        Execute("UPDATE BankDetails SET PrinterName = ?", "No Such Printer")
+        Forms.frmMain.cboRecipient.Text = "Ali Enterprise"
+        Forms.frmMain.txtAmount.Text = "1,250.50"
+        WhenShown("frmPrintPreview", Sub(f)
+                                         CType(f, App.frmPrintPreview).btnPrint.PerformClick()
+                                         f.Close()
+                                     End Sub)
+        Forms.frmMain.btnWriteCheque.PerformClick()
+        StringAssert.StartsWith("Printing failed.", Messages.Last())
+        Assert.IsEmpty(Query("SELECT * FROM Recipients"))
+        Assert.AreEqual("1000", Scalar("SELECT ChequeRunNo FROM BankDetails"))
+        Assert.AreEqual("F", Registry.LocalMachine.OpenSubKey(KEY_PATH).GetValue("Cached Code"))
+        Assert.AreEqual("1,250.50", Forms.frmMain.txtAmount.Text)
     End Sub
 End Class
