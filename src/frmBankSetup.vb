@@ -35,6 +35,13 @@ Public Class frmBankSetup
         Return strSetting.EndsWith("Left") Or strSetting.EndsWith("Top") Or strSetting.EndsWith("Width") Or strSetting.EndsWith("Height")
     End Function
 
+    ' The text a setting shows: alignment in the unit, two decimals, e.g. 6360 twips show as 11.22
+    ' in cm.
+    Private Function ShownValue(ByVal strSetting As String, ByVal Value As Object) As String
+        If IsAlignment(strSetting) Then Return Format(Value / MScale, "0.00")
+        Return Value & ""
+    End Function
+
     ''' <summary>
     ''' A command on ChequeDB whose values bind to its ? marks in order.
     ''' </summary>
@@ -59,9 +66,8 @@ Public Class frmBankSetup
             Value = rs.Fields(TmpCnt).Value
             If rs.Fields(TmpCnt).Name <> "ID" Then
                 If Not (TypeOf Value Is String Or IsDBNull(Value)) Then NumericSettings.Add(rs.Fields(TmpCnt).Name)
-                ' Twips to the unit, e.g. 6360 twips show as 11.22 in cm.
-                If IsAlignment(rs.Fields(TmpCnt).Name) Then Value = Format(Value / MScale, "0.00")
-                dgvSettings.Rows.Add(rs.Fields(TmpCnt).Name, Value & "")
+                ' The row keeps the stored value, so that a setting left as shown is saved as it was.
+                dgvSettings.Rows(dgvSettings.Rows.Add(rs.Fields(TmpCnt).Name, ShownValue(rs.Fields(TmpCnt).Name, Value))).Tag = Value
             End If
         Next
         rs.Close()
@@ -98,7 +104,9 @@ Public Class frmBankSetup
                 End If
                 rs.Close()
             End If
-            If NumericSettings.Contains(strSetting) Then
+            If strValue = ShownValue(strSetting, Row.Tag) Then
+                Values.Add(Row.Tag)
+            ElseIf NumericSettings.Contains(strSetting) Then
                 If Not IsNumeric(strValue) Then
                     MsgBox(strSetting & " must be a number.", MsgBoxStyle.Exclamation)
                     Exit Sub
