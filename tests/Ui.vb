@@ -62,7 +62,13 @@ Friend Module Ui
                 Dim act As Action(Of Form) = OnShown(strKey)
                 OnShown.Remove(strKey)
                 ' Run from the message loop, not inside this tick, so that its own dialogs get answered.
-                f.BeginInvoke(act, f)
+                f.BeginInvoke(New Action(Sub()
+                                             Try
+                                                 act(f)
+                                             Catch ex As Exception
+                                                 Messages.Add("Test step failed: " & ex.Message)
+                                             End Try
+                                         End Sub))
             End If
         Next
     End Sub
@@ -223,6 +229,7 @@ Public MustInherit Class ProgramTest
             f.Close()
         Next
         Pump(100)
+        Assert.IsFalse(Messages.Any(Function(m) m.StartsWith("Test step failed")), String.Join(" | ", Messages))
     End Sub
 End Class
 

@@ -5,11 +5,14 @@ Public Class WriteChequeTests
     Inherits ProgramTest
 
     ''' <summary>Clicks Write, then Print on the preview; returns the text of the page printed.</summary>
-    Private Function WriteAndPrint() As String
+    Private Function WriteAndPrint(Optional ByVal beforePrint As Action(Of App.frmPrintPreview) = Nothing) As String
         Dim strDir As String = Machine.RealHome & "/PDF"
         IO.Directory.CreateDirectory(strDir)
         Dim known As New HashSet(Of String)(IO.Directory.GetFiles(strDir))
-        WhenShown("frmPrintPreview", Sub(f) CType(f, App.frmPrintPreview).btnPrint.PerformClick())
+        WhenShown("frmPrintPreview", Sub(f)
+                                         If beforePrint IsNot Nothing Then beforePrint(f)
+                                         CType(f, App.frmPrintPreview).btnPrint.PerformClick()
+                                     End Sub)
         Forms.frmMain.btnWriteCheque.PerformClick()
         Dim strPdf As String = Nothing
         WaitFor(Function()
@@ -29,7 +32,11 @@ Public Class WriteChequeTests
         Dim main As App.frmMain = Forms.frmMain
         main.cboRecipient.Text = "Ali Enterprise"
         main.txtAmount.Text = "1,250.50"
-        Dim strPage As String = WriteAndPrint()
+        Dim strPage As String = WriteAndPrint(Sub(preview)
+                                                  preview.chkShowImage.Checked = False
+                                                  preview.chkShowGrid.Checked = True
+                                              End Sub)
+        Assert.AreEqual({False, True}, {main.ShowChequeImage, main.ShowGridLine})
         StringAssert.Contains("Ali Enterprise", strPage)
         StringAssert.Contains("1,250.50", strPage)
         StringAssert.Contains("ONE THOUSAND TWO HUNDRED FIFTY AND CENTS FIFTY ONLY", strPage)
