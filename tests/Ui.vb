@@ -236,7 +236,7 @@ End Class
 <SetUpFixture>
 Public Class Machine
     ''' <summary>The home CUPS writes printed PDFs under, before HOME moves.</summary>
-    Public Shared RealHome As String = Environment.GetEnvironmentVariable("HOME")
+    Public Shared RealHome As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile)
 
     ''' <summary>A registry, home and Windows folder of the tests' own, before the program runs.</summary>
     <OneTimeSetUp>

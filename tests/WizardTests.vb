@@ -20,7 +20,15 @@ Public Class WizardTests
 
     <Test>
     Public Sub FinishSavesCompanyBanksAndTrialThenOpensMainForm()
+        Dim blnSetup As Boolean = False
+        Answers.Enqueue(DialogResult.OK)
+        WhenShown("frmBankSetup", Sub(f)
+                                      blnSetup = True
+                                      f.Close()
+                                  End Sub)
         FinishWizard("Acme Trading", "MBB", "CIMB")
+        ' The first-use prompt, answered OK, opens Bank Setup.
+        WaitFor(Function() blnSetup)
         Assert.AreEqual("Acme Trading", Scalar("SELECT CoName FROM CoDetails"))
         Dim banks As List(Of Object()) = Query("SELECT BankCode, BankName, ChequeRunNo, ChequeWidth, PrinterName FROM BankDetails ORDER BY ID")
         Assert.AreEqual({"MBB", "MBB Bank", "1000", 11520L, "[Default]"}, banks(0))

@@ -23,6 +23,7 @@ Public Class WriteChequeTests
         Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & strPdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim strText As String = p.StandardOutput.ReadToEnd()
         p.WaitForExit()
+        IO.File.Delete(strPdf)
         Return System.Text.RegularExpressions.Regex.Replace(strText, "\s+", " ")
     End Function
 
