@@ -173,7 +173,7 @@ Friend Module Ui
 
     ''' <summary>
     ''' Goes through the Getting Started wizard with a company and one or two banks, by code, to
-    ''' its Finish page, then Finish: the main form shows and its first-use prompt is cancelled.
+    ''' its Finish page, then Finish: the main form shows and its first-use prompt is answered.
     ''' </summary>
     Public Sub FinishWizard(ByVal strCoName As String, ByVal ParamArray strBanks() As String)
         InstallKey(1)
@@ -193,8 +193,7 @@ Friend Module Ui
         Next
         Assert.IsTrue(wiz.panFinish.Visible, "finish page: " & String.Join(" | ", Messages))
         wiz.btnFinish.PerformClick()
-        WaitFor(Function() Forms.frmMain.Visible)
-        Pump()
+        WaitFor(Function() Messages.Any(Function(m) m.StartsWith("This is your first time")))
     End Sub
 End Module
 
