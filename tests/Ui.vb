@@ -16,7 +16,7 @@ Friend Module Ui
     Public Messages As New List(Of String)
     ''' <summary>Answers for the next message boxes; without one a box gets No, Cancel or OK.</summary>
     Public Answers As New Queue(Of DialogResult)
-    Private ReadOnly OnShown As New Dictionary(Of String, Action(Of Form))
+    Public ReadOnly OnShown As New Dictionary(Of String, Action(Of Form))
     Private ReadOnly Answered As New HashSet(Of Form)
     Private WithEvents Watcher As New Timer With {.Interval = 30}
 
@@ -220,6 +220,7 @@ Public MustInherit Class ProgramTest
         IO.File.Delete(WinDir & "/ecconfig.dll")
         Messages.Clear()
         Answers.Clear()
+        OnShown.Clear()
     End Sub
 
     <TearDown>
