@@ -185,6 +185,9 @@ starea:
                 ' must match the transformed usage count.
                 If String.Compare(AnjuanRang(ConvertDate(TempResource, False), 3, True), strValue(0)) = 0 Then
                     If String.Compare(AnjuanRang(ConvertUsage(TempCode), 5, True), strValue(1)) = 0 Then
+                        ' An error above (no ecconfig.dll, a missing field) resumes into this block,
+                        ' and is no match.
+                        If Err.Number <> 0 Then GoTo starea
                         TempResult = True
                         ' The decoded date is read as ddMMyyyy (day from characters 1-2, month
                         ' from 3-4, year from 5-8). CachedResource becomes the number of days

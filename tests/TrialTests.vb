@@ -64,5 +64,12 @@ Public Class TrialTests
         Messages.Clear()
         Assert.IsFalse(Write())
         StringAssert.StartsWith("End of Trial version.", Messages.Single())
+        ' Without ecconfig.dll there is nothing to match either.
+        SetTrial(Today, 0)
+        IO.File.Delete(WinDir & "/ecconfig.dll")
+        Restart()
+        Messages.Clear()
+        Assert.IsFalse(Write())
+        StringAssert.StartsWith("End of Trial version.", Messages.Single())
     End Sub
 End Class
