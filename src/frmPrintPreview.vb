@@ -99,8 +99,9 @@ Public Class frmPrintPreview
         DrawField(g, k, x0, y0, "Amount", "Amount", strAmount)
 
         ' As many words as fit Word1Width go on the first line, the rest on the second.
+        Dim fntWord1 As Font = FieldFont("Word1", k)
         Do While intWord <= UBound(strWords)
-            If g.MeasureString(Trim(strLine1 & " " & strWords(intWord)), FieldFont("Word1", k)).Width > BankField("Word1Width") * k Then Exit Do
+            If g.MeasureString(Trim(strLine1 & " " & strWords(intWord)), fntWord1).Width > BankField("Word1Width") * k Then Exit Do
             strLine1 = Trim(strLine1 & " " & strWords(intWord))
             intWord += 1
         Loop
