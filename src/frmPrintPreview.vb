@@ -222,8 +222,9 @@ ERROR_EXIT:
     End Sub
 
     Private Sub PrintCheque_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrintCheque.PrintPage
-        ' The page is in hundredths of an inch.
-        Dim k As Single = 100 / 1440
+        ' The page is drawn in points, 20 twips to a point.
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        Dim k As Single = 1 / 20
         DrawCheque(e.Graphics, k, BankField("ChequeLeft") * k, BankField("ChequeTop") * k)
     End Sub
 

@@ -4,7 +4,10 @@ Imports App = ezyCheque_Lite_Edition_2
 Public Class WriteChequeTests
     Inherits ProgramTest
 
-    ''' <summary>Clicks Write, then Print on the preview; returns the text of the page printed.</summary>
+    ''' <summary>The words of the page printed last, line by line: left and top in points, then the word.</summary>
+    Private Words As List(Of Text.RegularExpressions.Match)
+
+    ''' <summary>Clicks Write, then Print on the preview; returns the words of the page printed.</summary>
     Private Function WriteAndPrint(Optional ByVal beforePrint As Action(Of App.frmPrintPreview) = Nothing) As String
         Dim strDir As String = Machine.RealHome & "/PDF"
         IO.Directory.CreateDirectory(strDir)
@@ -20,12 +23,21 @@ Public Class WriteChequeTests
                     Return strPdf IsNot Nothing AndAlso New IO.FileInfo(strPdf).Length > 0
                 End Function, 60)
         Pump(1000)
-        Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & strPdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-bbox """ & strPdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim strText As String = p.StandardOutput.ReadToEnd()
         p.WaitForExit()
         IO.File.Delete(strPdf)
-        Return System.Text.RegularExpressions.Regex.Replace(strText, "\s+", " ")
+        Words = Text.RegularExpressions.Regex.Matches(strText, "<word xMin=""([\d.]+)"" yMin=""([\d.]+)""[^>]*>([^<]*)</word>").Cast(Of Text.RegularExpressions.Match)().OrderBy(Function(w) Math.Round(Val(w.Groups(2).Value))).ThenBy(Function(w) Val(w.Groups(1).Value)).ToList()
+        Return String.Join(" ", Words.Select(Function(w) w.Groups(3).Value))
     End Function
+
+    ''' <summary>Asserts that strWord was printed where the bank's layout puts strPlace, within 2 points.</summary>
+    Private Sub AssertPrintedAt(ByVal strWord As String, ByVal strPlace As String)
+        Dim word As Text.RegularExpressions.Match = Words.First(Function(w) w.Groups(3).Value = strWord)
+        Dim place() As Object = Query("SELECT (ChequeLeft + " & strPlace & "Left) / 20.0, (ChequeTop + " & strPlace & "Top) / 20.0 FROM BankDetails")(0)
+        Assert.AreEqual(CDbl(place(0)), Val(word.Groups(1).Value), 2, strWord)
+        Assert.AreEqual(CDbl(place(1)), Val(word.Groups(2).Value), 2, strWord)
+    End Sub
 
     <Test>
     Public Sub WriteAndPrintFinalizesCheque()
@@ -39,6 +51,7 @@ Public Class WriteChequeTests
                                               End Sub)
         Assert.AreEqual({False, True}, {main.ShowChequeImage, main.ShowGridLine})
         StringAssert.Contains("Ali Enterprise", strPage)
+        AssertPrintedAt("Ali", "Recipient")
         StringAssert.Contains("1,250.50", strPage)
         StringAssert.Contains("ONE THOUSAND TWO HUNDRED FIFTY AND CENTS FIFTY ONLY", strPage)
         StringAssert.Contains(Format(Today, "dd MMM yyyy"), strPage)
@@ -74,11 +87,12 @@ Public Class WriteChequeTests
     <Test>
     Public Sub PrintsBoxedDateAndSecuredAmount()
         FinishWizard("Acme Trading", "MBB")
-        Execute("UPDATE BankDetails SET DateType = ?, SecureStyle = ?, SecureChar = ?, AmountWidth = ?", 1, 1, "*", 4000)
+        Execute("UPDATE BankDetails SET DateType = ?, SecureStyle = ?, SecureChar = ?, AmountWidth = ?, Orientation = ?, ChequeLeft = ?, ChequeTop = ?", 1, 1, "*", 4000, 0, 1440, 720)
         Forms.frmMain.cboRecipient.Text = "Ali Enterprise"
         Forms.frmMain.txtAmount.Text = "1,250.50"
         Dim strPage As String = WriteAndPrint()
         StringAssert.Contains("**********1,250.50", strPage)
+        AssertPrintedAt("**********1,250.50", "Amount")
         StringAssert.Contains(Format(Today, "ddMMyyyy"), strPage.Replace(" ", ""))
         StringAssert.DoesNotContain(Format(Today, "dd MMM yyyy"), strPage)
     End Sub
