@@ -122,6 +122,7 @@ Public Class OptionsTests
                                     Assert.IsTrue(CType(f, App.frmOptions).panBuyNow.Visible)
                                     f.Close()
                                 End Sub)
+        Assert.AreEqual(New Drawing.Size(78, 23), Forms.frmMain.imgBuyNow.Size)
         Click(Forms.frmMain.imgBuyNow)
         StringAssert.EndsWith("Buy Now", Messages.Last())
         StringAssert.StartsWith("ezyCheque Lite Edition;", Clipboard.GetText())
