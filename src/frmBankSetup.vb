@@ -122,8 +122,15 @@ Public Class frmBankSetup
         Values.Add(BankIDs(cboBanks.SelectedIndex))
 
         ChequeDB.BeginTrans()
-        NewCommand("UPDATE BankDetails SET " & strSet & " WHERE ID = ?", Values.ToArray()).Execute()
-        ChequeDB.CommitTrans()
+        Try
+            NewCommand("UPDATE BankDetails SET " & strSet & " WHERE ID = ?", Values.ToArray()).Execute()
+            ChequeDB.CommitTrans()
+        Catch
+            ' A failed save, e.g. on a locked database, is undone and Bank Setup stays open.
+            ChequeDB.RollbackTrans()
+            MsgBox("Error #: " & Err.Number.ToString & vbCrLf & "Error Desc: " & Err.Description & vbCrLf & "Saving Bank Setup", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End Try
 
         frmMain.LoadBanksComboBox()
         Me.Close()

@@ -80,6 +80,7 @@ Public Class frmOptions
                 ' Starting both paths equal lets OK skip file work when the logo was not changed.
                 strCoLogoDirTemp = strCoLogoDir
             End If
+            .Close()
         End With
 
         'Load about product
@@ -155,8 +156,15 @@ Public Class frmOptions
         Next
         ' CompID stays 0 when CoDetails had no row at load.
         cmdCo.Parameters.Append(cmdCo.CreateParameter(, DataTypeEnum.adInteger, ParameterDirectionEnum.adParamInput, , CInt(CompID)))
-        cmdCo.Execute()
-        ChequeDB.CommitTrans()
+        Try
+            cmdCo.Execute()
+            ChequeDB.CommitTrans()
+        Catch
+            ' A failed save, e.g. on a locked database, is undone and Options stays open.
+            ChequeDB.RollbackTrans()
+            MsgBox("Error #: " & Err.Number.ToString & vbCrLf & "Error Desc: " & Err.Description & vbCrLf & "Saving Company Details", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End Try
 
         ' Runs after the commit so the main form reads the saved values.
         frmMain.Retrieve_Co_Details()
@@ -245,6 +253,7 @@ Public Class frmOptions
             End If
         End If
 
+        If Not AppKey Is Nothing Then AppKey.Close()
         AppKey = Nothing
     End Sub
 
@@ -288,6 +297,10 @@ Public Class frmOptions
         Return 1
 
 L0:
+        ' Undoes the update's transaction; with none open the rollback's own error is passed over.
+        On Error GoTo -1
+        On Error Resume Next
+        ChequeDB.RollbackTrans()
         Return 0
     End Function
 

@@ -66,6 +66,20 @@ Public Class OptionsTests
     End Sub
 
     <Test>
+    Public Sub OkOnLockedDatabaseShowsErrorThenSavesOnceFree()
+        FinishWizard("Acme Trading", "MBB")
+        WithOptions(Sub(opt)
+                        opt.txtCoName.Text = "Acme Holdings"
+                        Dim db As ADODB.Connection = LockDatabase()
+                        opt.btnOK.PerformClick()
+                        db.Close()
+                        StringAssert.EndsWith("Saving Company Details", Messages.Last())
+                        opt.btnOK.PerformClick()
+                    End Sub)
+        Assert.AreEqual("Acme Holdings", Scalar("SELECT CoName FROM CoDetails"))
+    End Sub
+
+    <Test>
     Public Sub CancelLeavesEverything()
         FinishWizard("Acme Trading", "MBB")
         ChooseFile(NewPicture("cancelledlogo.png", 30, 60))

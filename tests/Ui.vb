@@ -67,6 +67,7 @@ Friend Module Ui
                                                  act(f)
                                              Catch ex As Exception
                                                  Messages.Add("Test step failed: " & ex.Message)
+                                                 f.Close()
                                              End Try
                                          End Sub))
             End If
@@ -146,6 +147,14 @@ Friend Module Ui
     Public Sub Execute(ByVal strSQL As String, ByVal ParamArray Values() As Object)
         NewCommand(App.ChequeDB, strSQL, Values).Execute()
     End Sub
+
+    ''' <summary>Another program holding a write on the program's database, until it closes.</summary>
+    Public Function LockDatabase() As ADODB.Connection
+        Dim db As New ADODB.Connection
+        db.Open("data source=" & IO.Path.Combine(Application.StartupPath, "chequedb.mdb"))
+        NewCommand(db, "BEGIN IMMEDIATE", {}).Execute()
+        Return db
+    End Function
 
     Public Function Query(ByVal strSQL As String, ByVal ParamArray Values() As Object) As List(Of Object())
         Dim rs As New ADODB.Recordset

@@ -62,6 +62,10 @@ Public Class Connection
         Run("COMMIT")
     End Sub
 
+    Public Sub RollbackTrans()
+        Run("ROLLBACK")
+    End Sub
+
     Public Sub Close()
         Db.Close()
     End Sub
