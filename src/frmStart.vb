@@ -48,8 +48,13 @@ Public Class frmStart
             ' first row read back is this one.
             With ChequeDB
                 .BeginTrans()
-                ExecuteSql("INSERT INTO CoDetails (CoName, CoAddress, CoTel, CoFax, CoEmail, LogoDir) VALUES (?, ?, ?, ?, ?, ?)", txtCoName.Text, txtCoAddress.Text, txtCoTel.Text, txtCoFax.Text, txtCoEmail.Text, strCoLogoDir)
-                .CommitTrans()
+                Try
+                    ExecuteSql("INSERT INTO CoDetails (CoName, CoAddress, CoTel, CoFax, CoEmail, LogoDir) VALUES (?, ?, ?, ?, ?, ?)", txtCoName.Text, txtCoAddress.Text, txtCoTel.Text, txtCoFax.Text, txtCoEmail.Text, strCoLogoDir)
+                    .CommitTrans()
+                Catch
+                    .RollbackTrans()
+                    Throw
+                End Try
                 CoDetails.Open("SELECT * FROM CoDetails", ChequeDB, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
                 CompID = CoDetails.Fields("ID").Value
             End With
@@ -98,6 +103,7 @@ Public Class frmStart
         Else
             GotBankData = True
         End If
+        BankDetailsRec.Close()
         BankDetailsRec = Nothing
 
         ShowPage()
@@ -252,6 +258,7 @@ Public Class frmStart
                 End If
             End If
         End If
+        If Not ReadReq Is Nothing Then ReadReq.Close()
 
     End Sub
 
@@ -466,6 +473,11 @@ Public Class frmStart
         Exit Sub
 Hell:
         Call MsgBox("Error #: " & Err.Number.ToString & vbCrLf & "Error Desc: " & "Creating Database.", MsgBoxStyle.Exclamation)
+        ' Undoes the failed statement's transaction; with none open the rollback's own error is
+        ' passed over.
+        On Error GoTo -1
+        On Error Resume Next
+        ChequeDB.RollbackTrans()
     End Sub
     ''' <summary>
     ''' Offers to import from the older database: payee names into Recipients, settings into the
@@ -479,6 +491,7 @@ Hell:
 
         ' Check if the software is installed in folder <Program Files>\ezyCheque Lite
         Dim strOldPath As String
+        Dim OldChequeDB As Connection
         strOldPath = My.Computer.FileSystem.SpecialDirectories.ProgramFiles & "\ezyCheque Lite\chequedb.mdb"
         If My.Computer.FileSystem.FileExists(strOldPath) Then
             'Ask if user wants to import data from the older database
@@ -489,7 +502,6 @@ Hell:
                 Dim ImportUrNotes As String
                 Dim PrintOrientation As Integer
 
-                Dim OldChequeDB As Connection
                 OldChequeDB = New Connection
                 'Provides the ability to access database previously made in Access 97
                 With OldChequeDB
@@ -586,7 +598,7 @@ Hell:
                 'Check if the banks imported is more than 2
                 If TmpCnt > 2 Then
                     ImportUrNotes = vbCrLf + "- Please note that Trial Version can only view 2 banks' record." + vbCrLf + "Please purchase the Full Version to enable all."
-                    If TmpCnt > 11 Then
+                    If Not CoDetails.EOF Then
                         ImportUrNotes += vbCrLf + "- Not all bank's record are imported due to new version limitation of 10 banks per license."
                     End If
                 End If
@@ -605,5 +617,11 @@ Hell:
         Exit Sub
 Hell:
         Call MsgBox("Error")
+        ' Undoes the failed part's transaction and closes the old database; what is not open is
+        ' passed over.
+        On Error GoTo -1
+        On Error Resume Next
+        ChequeDB.RollbackTrans()
+        OldChequeDB.Close()
     End Sub
 End Class

@@ -112,6 +112,28 @@ Public Class WizardTests
     End Sub
 
     <Test>
+    Public Sub FinishOnLockedDatabaseLeavesLaterSavesWorking()
+        InstallKey(1)
+        StartProgram()
+        Wizard.btnNext.PerformClick()
+        Wizard.txtCoName.Text = "Acme Trading"
+        Wizard.btnNext.PerformClick()
+        Wizard.btnNext.PerformClick()
+        Dim db As ADODB.Connection = LockDatabase()
+        EnterBank("Maybank", "MBB", "1000")
+        db.Close()
+        StringAssert.EndsWith("Creating Database.", Messages.Last())
+        Wizard.btnFinish.PerformClick()
+        WaitFor(Function() Messages.Any(Function(m) m.StartsWith("This is your first time")))
+        WhenShown("frmOptions", Sub(f)
+                                    CType(f, App.frmOptions).txtCoName.Text = "Acme Trading"
+                                    CType(f, App.frmOptions).btnOK.PerformClick()
+                                End Sub)
+        Forms.frmMain.btnOptions.PerformClick()
+        Assert.AreEqual("Acme Trading", Scalar("SELECT CoName FROM CoDetails"))
+    End Sub
+
+    <Test>
     Public Sub CancelCloses()
         InstallKey(1)
         StartProgram()
@@ -156,9 +178,8 @@ Public Class WizardTests
         Return strDir
     End Function
 
-    <Test>
-    Public Sub ImportsPreviousVersion()
-        Dim strDir As String = MakeOldDatabase()
+    ''' <summary>Starts a new install, answers Yes to the import and removes the old database.</summary>
+    Private Sub StartAndImport(ByVal strDir As String)
         InstallKey(1)
         Answers.Enqueue(DialogResult.Yes)
         Try
@@ -166,6 +187,12 @@ Public Class WizardTests
         Finally
             IO.Directory.Delete(strDir, True)
         End Try
+    End Sub
+
+    <Test>
+    Public Sub ImportsPreviousVersion()
+        Dim strDir As String = MakeOldDatabase()
+        StartAndImport(strDir)
         StringAssert.StartsWith("Total banks record(s) imported: 2", Messages.Last())
         Assert.AreEqual("Old Company", Wizard.txtCoName.Text)
         Assert.AreEqual({"Old Payee", "Other Payee"}, Query("SELECT Name FROM Recipients ORDER BY Name").Select(Function(r) r(0)))
@@ -176,5 +203,21 @@ Public Class WizardTests
         Wizard.btnNext.PerformClick()
         Assert.IsTrue(Wizard.panFinish.Visible)
         Assert.AreEqual(2, Query("SELECT * FROM BankDetails").Count)
+    End Sub
+
+    <Test>
+    Public Sub FailedBankImportIsUndoneAndWizardGoesOn()
+        Dim strDir As String = MakeOldDatabase()
+        Dim db As New ADODB.Connection
+        db.Open("data source=" & strDir & "/chequedb.mdb")
+        NewCommand(db, "UPDATE BankCheque SET ChequeWidth = NULL WHERE BankCode = ?", {"OLD2"}).Execute()
+        db.Close()
+        StartAndImport(strDir)
+        Assert.AreEqual("Error", Messages.Last())
+        Assert.IsEmpty(Query("SELECT * FROM BankDetails"))
+        Assert.AreEqual(1, Query("SELECT * FROM CoDetails").Count)
+        Wizard.btnNext.PerformClick()
+        Wizard.btnNext.PerformClick()
+        Assert.IsTrue(Wizard.panNoBanks.Visible)
     End Sub
 End Class
