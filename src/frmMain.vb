@@ -97,7 +97,7 @@ ERROR_EXIT:
             Exit Sub
         End If
 
-        If Not cboBanks.Text = "[No data]" Or cboBanks.Text = "" Then
+        If Not (cboBanks.Text = "[No data]" Or cboBanks.Text = "") Then
             ' Writing is refused once the payee list holds 21 or more names. New payees are added
             ' to that list after each cheque.
             If cboRecipient.Items.Count < 21 Then
@@ -113,7 +113,7 @@ ERROR_EXIT:
 
 
     Private Sub btnPrintDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintDate.Click
-        If Not cboBanks.Text = "[No data]" Or cboBanks.Text = "" Then
+        If Not (cboBanks.Text = "[No data]" Or cboBanks.Text = "") Then
             MsgBox("Not available for trial version." & vbCrLf & "This section allow you to print date only.", MsgBoxStyle.Information)
         Else
             MsgBox("Unable to perform operation. No bank data found.", MsgBoxStyle.Exclamation)
@@ -264,6 +264,7 @@ ERROR_EXIT:
         Exit Sub
 
 ERROR_EXIT:
+        If Not rs Is Nothing AndAlso rs.State = 1 Then rs.Close()
         MsgBox("Error #: " & Err.Number.ToString & vbCrLf & "Error Desc: " & Err.Description & vbCrLf & "Loading Bank", MsgBoxStyle.Exclamation)
     End Sub
 
@@ -426,6 +427,7 @@ ERROR_EXIT:
                     .MoveNext()
                 Loop
             End If
+            .Close()
         End With
         rs = Nothing
         ' This is set back to True before the index is set, so selecting item 0 loads that bank's
@@ -491,8 +493,13 @@ ERROR_EXIT:
                     ' columns get empty string literals built from Chr(34) pairs.
                     If .EOF Then
                         ChequeDB.BeginTrans()
-                        NewCommand("INSERT INTO Recipients (Name, StreetAddress, City, State, ZipCode, Country, TelNo, FaxNo, Email) VALUES (?, " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ")", Me.cboRecipient.Text).Execute()
-                        ChequeDB.CommitTrans()
+                        Try
+                            NewCommand("INSERT INTO Recipients (Name, StreetAddress, City, State, ZipCode, Country, TelNo, FaxNo, Email) VALUES (?, " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ")", Me.cboRecipient.Text).Execute()
+                            ChequeDB.CommitTrans()
+                        Catch
+                            ChequeDB.RollbackTrans()
+                            Throw
+                        End Try
                     End If
                     .Close()
 
@@ -513,10 +520,16 @@ ERROR_EXIT:
                 'PURPOSE: Updates the Cheque Run No of the Bank in BankDetails table. This ensures that Cheque Run no is consecutive and maintained.
                 'The line below is a "hack" to ensure that chequerun no is not updated incorrectly.
 
-                If CDbl(Me.ChequeRunNo) + 1 = CDbl(Me.txtChequeNo.Text) Then
+                If IsNumeric(Me.txtChequeNo.Text) AndAlso CDbl(Me.ChequeRunNo) + 1 = CDbl(Me.txtChequeNo.Text) Then
                     ChequeDB.BeginTrans()
-                    NewCommand("UPDATE BankDetails SET ChequeRunNo = ? WHERE ID = " & Me.BankID & "", Me.txtChequeNo.Text).Execute()
-                    ChequeDB.CommitTrans()
+                    Try
+                        NewCommand("UPDATE BankDetails SET ChequeRunNo = ? WHERE ID = " & Me.BankID & "", Me.txtChequeNo.Text).Execute()
+                        ChequeDB.CommitTrans()
+                    Catch
+                        ' A failed update is undone; the print preview reports the error.
+                        ChequeDB.RollbackTrans()
+                        Throw
+                    End Try
                     Me.ChequeRunNo = Me.txtChequeNo.Text
                     Me.txtChequeNo.Text = CDbl(Me.ChequeRunNo) + 1
                 Else
