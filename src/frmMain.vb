@@ -209,7 +209,7 @@ ERROR_EXIT:
             DateFormat = "dd MMM yyyy"
             General.FirstDayOfWeek = 0
             WordCase = "UPPER CASE"
-            chequeMeasurement = 1
+            chequeMeasurement = M_CM
             ShowChequeImage = True
             ShowGridLine = False
             EnableChequeNo = False
@@ -219,7 +219,7 @@ ERROR_EXIT:
             DateFormat = rk.GetValue("DateFormat", "dd MMM yyyy")
             General.FirstDayOfWeek = rk.GetValue("FirstDayOfWeek", 0)
             WordCase = rk.GetValue("WordCase", "UPPER CASE")
-            chequeMeasurement = rk.GetValue("chequeMeasurement", 1)
+            chequeMeasurement = rk.GetValue("chequeMeasurement", M_CM)
             ShowChequeImage = rk.GetValue("ShowChequeImage", True)
             ShowGridLine = rk.GetValue("ShowGridLine", False)
             EnableChequeNo = rk.GetValue("EnableChequeNo", False)

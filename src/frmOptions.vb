@@ -46,7 +46,7 @@ Public Class frmOptions
 
         cboDateFormat.Text = frmMain.DateFormat
 
-        If frmMain.chequeMeasurement = 1 Then
+        If frmMain.chequeMeasurement = frmMain.M_CM Then
             'Cm
             radioCM.Checked = True
         Else
@@ -172,13 +172,13 @@ Public Class frmOptions
         ' Taken from Text, so a typed format not in the list is kept too.
         frmMain.DateFormat = cboDateFormat.Text
         If radioCM.Checked = True Then
-            frmMain.chequeMeasurement = 1
-            ' Twips per centimetre and per inch (1440 / 2.54 ≈ 567). Codes 1 and 2 must match the
-            ' check in Load, where anything but 1 means inches.
+            frmMain.chequeMeasurement = frmMain.M_CM
+            ' Twips per centimetre and per inch (1440 / 2.54 ≈ 567). Load reads anything but M_CM
+            ' as inches.
             MScale = 567
         Else
             'Inches
-            frmMain.chequeMeasurement = 2
+            frmMain.chequeMeasurement = frmMain.M_INCHES
             MScale = 1440
         End If
 
