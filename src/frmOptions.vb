@@ -281,7 +281,7 @@ Public Class frmOptions
     End Sub
 
     Private Function ChangeNewPass(ByVal newPass As String) As Integer
-        On Error GoTo L0
+        On Error GoTo ERROR_EXIT
 
         ChequeDB.BeginTrans()
         Dim cmdPass As New ADODB.Command
@@ -291,12 +291,12 @@ Public Class frmOptions
         cmdPass.Execute()
         ChequeDB.CommitTrans()
 
-        ' Updated only after the commit. Any error jumps to L0 and returns 0 instead of 1.
+        ' Updated only after the commit. Any error jumps to ERROR_EXIT and returns 0 instead of 1.
         pID = newPass
 
         Return 1
 
-L0:
+ERROR_EXIT:
         ' Undoes the update's transaction; with none open the rollback's own error is passed over.
         On Error GoTo -1
         On Error Resume Next
@@ -305,7 +305,7 @@ L0:
     End Function
 
     Private Sub btnGenerateRegistry_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        On Error GoTo L0
+        On Error GoTo ERROR_EXIT
 
         If txtCoName.Text = "" Then
             LBNav.SelectedIndex = 2
@@ -327,7 +327,7 @@ L0:
         myfile.Close()
         System.Diagnostics.Process.Start(Application.StartupPath & "\registry.txt")
         Exit Sub
-L0:
+ERROR_EXIT:
         MsgBox("Error generating registry information", MsgBoxStyle.Exclamation, "ezyCheque")
     End Sub
 
@@ -353,7 +353,7 @@ L0:
     End Sub
 
     Private Sub BuyNow()
-        On Error GoTo L0
+        On Error GoTo ERROR_EXIT
 
         ' Name and email are required. The Company Details panel is shown first so the focused box
         ' is visible.
@@ -380,7 +380,7 @@ L0:
         System.Diagnostics.Process.Start("http://www.vendor.example/order.php?ID=1&a=&b=" & Uri.EscapeDataString(txtCoName.Text) & "&c=" & Uri.EscapeDataString(txtCoEmail.Text) & "&d=" & Uri.EscapeDataString(txtCoTel.Text) & "&e=" & Uri.EscapeDataString(txtCoAddress.Text) & "&f=" & Uri.EscapeDataString(txtSoftwareID.Text))
 
         Exit Sub
-L0:
+ERROR_EXIT:
         MsgBox("Error #: " & Err.Number.ToString & vbCrLf & "Error Desc: " & Err.Description & vbCrLf & "Buy Now", MsgBoxStyle.Exclamation)
     End Sub
 
