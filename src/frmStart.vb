@@ -120,7 +120,7 @@ Public Class frmStart
         Cmd.CommandText = Sql
         Cmd.CommandType = CommandTypeEnum.adCmdText
         For Each Value As Object In Values
-            strValue = CStr(Value & "")
+            strValue = Value & ""
             ' Text over 255 characters goes as a long parameter, shorter text as a plain string.
             ' The size is at least 1, so an empty string still gets a positive length. For
             ' example, "" gives adVarWChar size 1, and a 300-character address gives
@@ -399,8 +399,7 @@ Public Class frmStart
         On Error GoTo Hell
         Cursor.Current = Cursors.WaitCursor
 
-        Dim BankDetailsRec As Recordset
-        Dim TmpCnt, TmpMaxBanks As Integer
+        Dim TmpCnt As Integer
         Dim ReadReq As Microsoft.Win32.RegistryKey ' Read the registry
         Dim writeb As System.IO.StreamWriter
 
@@ -427,7 +426,6 @@ Public Class frmStart
         End If
 
         'Save to database.
-        BankDetailsRec = New Recordset
         With ChequeDB
             .BeginTrans()
 
