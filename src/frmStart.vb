@@ -496,7 +496,7 @@ Hell:
             If MsgBox("A previous version of ezyCheque is installed in this computer. Do you want to import the data from the previous version?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 Cursor.Current = Cursors.WaitCursor
                 'Access the old database
-                Dim PayeeName As String
+                Dim AmountLanguage As String
                 Dim ImportUrNotes As String
                 Dim PrintOrientation As Integer
 
@@ -511,25 +511,25 @@ Hell:
                 'Import everything without any comments
                 Dim TmpCnt As Integer
 
-                Dim CoNameDetail, CoDetails As Recordset
+                Dim OldPayees, OldRecords As Recordset
 
                 'Insert the data in the list
                 ChequeDB.BeginTrans()
-                CoNameDetail = New Recordset
-                CoNameDetail.Open("SELECT * FROM Company", OldChequeDB, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-                While Not CoNameDetail.EOF
+                OldPayees = New Recordset
+                OldPayees.Open("SELECT * FROM Company", OldChequeDB, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+                While Not OldPayees.EOF
                     ' Only the name is carried over; the other recipient fields are stored as
                     ' empty strings.
-                    ExecuteSql("INSERT INTO Recipients (Name, StreetAddress, City, State, ZipCode, Country, TelNo, FaxNo, Email) VALUES (?, " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ")", CoNameDetail.Fields("Name").Value)
-                    CoNameDetail.MoveNext()
+                    ExecuteSql("INSERT INTO Recipients (Name, StreetAddress, City, State, ZipCode, Country, TelNo, FaxNo, Email) VALUES (?, " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ", " & Chr(34) & Chr(34) & ")", OldPayees.Fields("Name").Value)
+                    OldPayees.MoveNext()
                 End While
                 ChequeDB.CommitTrans()
-                CoNameDetail.Close()
-                CoNameDetail = Nothing
+                OldPayees.Close()
+                OldPayees = Nothing
 
-                CoDetails = New Recordset
-                CoDetails.Open("SELECT * FROM Settings", OldChequeDB, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-                If Not CoDetails.EOF Then
+                OldRecords = New Recordset
+                OldRecords.Open("SELECT * FROM Settings", OldChequeDB, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+                If Not OldRecords.EOF Then
                     ' Insert settings in registry
                     Dim WriteReq As Microsoft.Win32.RegistryKey ' Write to the registry
                     WriteReq = My.Computer.Registry.CurrentUser.OpenSubKey("Software\\calriLix\\ezyCheque Lite Edition\\Settings", True)
@@ -540,44 +540,44 @@ Hell:
                         WriteReq = My.Computer.Registry.CurrentUser.OpenSubKey("Software\\calriLix\\ezyCheque Lite Edition\\Settings", True)
                     End If
                     'DateFormat from dd/mm/yyyy to dd/MM/yyyy
-                    WriteReq.SetValue("DateFormat", Replace(CoDetails.Fields("DateFormat").Value, "m", "M"))
-                    WriteReq.SetValue("WordCase", CoDetails.Fields("WordCase").Value)
-                    WriteReq.SetValue("ClearFields", CoDetails.Fields("ClearData").Value)
-                    WriteReq.SetValue("AlertUser", CoDetails.Fields("AlertUser").Value)
+                    WriteReq.SetValue("DateFormat", Replace(OldRecords.Fields("DateFormat").Value, "m", "M"))
+                    WriteReq.SetValue("WordCase", OldRecords.Fields("WordCase").Value)
+                    WriteReq.SetValue("ClearFields", OldRecords.Fields("ClearData").Value)
+                    WriteReq.SetValue("AlertUser", OldRecords.Fields("AlertUser").Value)
                     ' Load inserts the initial CoDetails row after this returns, so this name is
                     ' saved with it.
-                    txtCoName.Text = CoDetails.Fields("RegisterUser").Value
+                    txtCoName.Text = OldRecords.Fields("RegisterUser").Value
                 End If
-                CoDetails.Close()
-                CoDetails = Nothing
+                OldRecords.Close()
+                OldRecords = Nothing
 
                 TmpCnt = 0
                 ImportUrNotes = ""
-                CoDetails = New Recordset
-                CoDetails.Open("SELECT * FROM BankCheque", OldChequeDB, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+                OldRecords = New Recordset
+                OldRecords.Open("SELECT * FROM BankCheque", OldChequeDB, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
                 ' All bank rows go in one transaction. Each insert binds twelve parameters in '?'
                 ' order: bank name, code, account no, BankAdd, Notes, PrinterName, then the six
                 ' font names. Branch is left empty, ChequeRunNo starts at "100000", and
                 ' ChequeImgPath gets ImportUrNotes, which is still "" here.
                 ChequeDB.BeginTrans()
                 ' At most 11 bank rows are imported, so TmpCnt ends between 0 and 11.
-                While (Not CoDetails.EOF) And (TmpCnt < 11)
+                While (Not OldRecords.EOF) And (TmpCnt < 11)
                     'Change or reset all the variables with real data.
 
                     'Change the orientation to correct values.
-                    If CoDetails.Fields("Orientation").Value = "L" Then
+                    If OldRecords.Fields("Orientation").Value = "L" Then
                         ' Old orientation "L" maps to 1; anything else maps to 0.
                         PrintOrientation = 1
                     Else
                         PrintOrientation = 0
                     End If
                     'Change amount language from integer to string
-                    If CoDetails.Fields("AmountLanguage").Value = 1 Then
+                    If OldRecords.Fields("AmountLanguage").Value = 1 Then
                         ' Old AmountLanguage 1 means English; any other value becomes "B.
                         ' Malaysia".
-                        PayeeName = "English"
+                        AmountLanguage = "English"
                     Else
-                        PayeeName = "B. Malaysia"
+                        AmountLanguage = "B. Malaysia"
                     End If
 
                     'Comment: Parameter ChequeImgPath = filename only.
@@ -585,8 +585,8 @@ Hell:
                     'Insert new format Into BankDetails.
                     'For Ease of everyone. Width should get from parameter Recordset "ChequeW".
                     'Do Not Insert Message passing.
-                    ExecuteSql("INSERT INTO BankDetails (BankName, BankCode, AccNo, Branch, BankAdd, ChequeRunNo, Notes, AmountLanguage, ChequeImgPath, PrinterName, Orientation, ChequeWidth, ChequeHeight, ChequeTop, ChequeLeft, DateType, DateLeft, DateTop, DateWidth, DateFont, DateFontSize, DateFontStyle, RecipientLeft, RecipientTop, RecipientWidth, RecipientFont, RecipientFontSize, RecipientFontStyle, AmountLeft, AmountTop, AmountWidth, AmountFont, AmountFontSize, AmountFontStyle, Word1Left, Word1Top, Word1Width, Word1Font, Word1FontSize, Word1FontStyle, Word2Left, Word2Top, Word2Width, Word2Font, Word2FontSize, Word2FontStyle, SDateD1Left, SDateD1Top, SDateD1Width, SDateD2Left, SDateD2Top, SDateD2Width, SDateM1Left, SDateM1Top, SDateM1Width, SDateM2Left, SDateM2Top, SDateM2Width, SDateY1Left, SDateY1Top, SDateY1Width, SDateY2Left, SDateY2Top, SDateY2Width, SDateY3Left, SDateY3Top, SDateY3Width, SDateY4Left, SDateY4Top, SDateY4Width, SDateFont, SDateFontSize, SDateFontStyle, PrintMemo, MemoLeft, MemoTop, MemoWidth, MemoFont, MemoFontSize, MemoFontStyle, SecureStyle, SecureChar) VALUES (?, ?, ?, " & Chr(34) & Chr(34) & ", ?, " & Chr(34) & "100000" & Chr(34) & ", ?, " & Chr(34) & PayeeName & Chr(34) & ", " & Chr(34) & ImportUrNotes & Chr(34) & ", ?, " & PrintOrientation & ", " & CoDetails.Fields("ChequeWidth").Value & ", " & CoDetails.Fields("ChequeHeight").Value & ", " & CoDetails.Fields("ChequeTop").Value & ", " & CoDetails.Fields("ChequeLeft").Value & ", " & CoDetails.Fields("DateType").Value & ", " & CoDetails.Fields("DateLeft").Value & ", " & CoDetails.Fields("DateTop").Value & ", " & CoDetails.Fields("DateWidth").Value & ", ?, " & CoDetails.Fields("DateFontSize").Value & ", " & CoDetails.Fields("DateFontStyle").Value & ", " & CoDetails.Fields("RecipientLeft").Value & ", " & CoDetails.Fields("RecipientTop").Value & ", " & CoDetails.Fields("RecipientWidth").Value & ", ?, " & CoDetails.Fields("RecipientFontSize").Value & ", " & CoDetails.Fields("RecipientFontStyle").Value & ", " & CoDetails.Fields("AmountLeft").Value & ", " & CoDetails.Fields("AmountTop").Value & ", " & CoDetails.Fields("AmountWidth").Value & ", ?, " & CoDetails.Fields("AmountFontSize").Value & ", " & CoDetails.Fields("AmountFontStyle").Value & ", " & CoDetails.Fields("Word1Left").Value & ", " & CoDetails.Fields("Word1Top").Value & ", " & CoDetails.Fields("Word1Width").Value & ", ?, " & CoDetails.Fields("Word1FontSize").Value & ", " & CoDetails.Fields("Word1FontStyle").Value & ", " & CoDetails.Fields("Word2Left").Value & ", " & CoDetails.Fields("Word2Top").Value & ", " & CoDetails.Fields("Word2Width").Value & ", ?, " & CoDetails.Fields("Word2FontSize").Value & ", " & CoDetails.Fields("Word2FontStyle").Value & ", " & CoDetails.Fields("SDateD1Left").Value & ", " & CoDetails.Fields("SDateD1Top").Value & ", " & CoDetails.Fields("SDateD1Width").Value & ", " & CoDetails.Fields("SDateD2Left").Value & ", " & CoDetails.Fields("SDateD2Top").Value & ", " & CoDetails.Fields("SDateD2Width").Value & ", " & CoDetails.Fields("SDateM1Left").Value & ", " & CoDetails.Fields("SDateM1Top").Value & ", " & CoDetails.Fields("SDateM1Width").Value & ", " & CoDetails.Fields("SDateM2Left").Value & ", " & CoDetails.Fields("SDateM2Top").Value & ", " & CoDetails.Fields("SDateM2Width").Value & ", " & CoDetails.Fields("SDateY1Left").Value & ", " & CoDetails.Fields("SDateY1Top").Value & ", " & CoDetails.Fields("SDateY1Width").Value & ", " & CoDetails.Fields("SDateY2Left").Value & ", " & CoDetails.Fields("SDateY2Top").Value & ", " & CoDetails.Fields("SDateY2Width").Value & ", " & CoDetails.Fields("SDateY3Left").Value & ", " & CoDetails.Fields("SDateY3Top").Value & ", " & CoDetails.Fields("SDateY3Width").Value & ", " & CoDetails.Fields("SDateY4Left").Value & ", " & CoDetails.Fields("SDateY4Top").Value & ", " & CoDetails.Fields("SDateY4Width").Value & ", ?, " & CoDetails.Fields("SDateFontSize").Value & ", " & CoDetails.Fields("SDateFontStyle").Value & ", " & "FALSE" & ", " & "240" & ", " & "3675" & ", " & "6045" & ", " & Chr(34) & "Arial" & Chr(34) & ", " & "10" & ", " & "0" & ", " & "0" & ", " & Chr(34) & "*" & Chr(34) & ")", CoDetails.Fields("BankName").Value, CoDetails.Fields("BankCode").Value, CoDetails.Fields("AccNo").Value, CoDetails.Fields("BankAdd").Value, CoDetails.Fields("Notes").Value, CoDetails.Fields("PrinterName").Value, CoDetails.Fields("DateFont").Value, CoDetails.Fields("RecipientFont").Value, CoDetails.Fields("AmountFont").Value, CoDetails.Fields("Word1Font").Value, CoDetails.Fields("Word2Font").Value, CoDetails.Fields("SDateFont").Value)
-                    CoDetails.MoveNext()
+                    ExecuteSql("INSERT INTO BankDetails (BankName, BankCode, AccNo, Branch, BankAdd, ChequeRunNo, Notes, AmountLanguage, ChequeImgPath, PrinterName, Orientation, ChequeWidth, ChequeHeight, ChequeTop, ChequeLeft, DateType, DateLeft, DateTop, DateWidth, DateFont, DateFontSize, DateFontStyle, RecipientLeft, RecipientTop, RecipientWidth, RecipientFont, RecipientFontSize, RecipientFontStyle, AmountLeft, AmountTop, AmountWidth, AmountFont, AmountFontSize, AmountFontStyle, Word1Left, Word1Top, Word1Width, Word1Font, Word1FontSize, Word1FontStyle, Word2Left, Word2Top, Word2Width, Word2Font, Word2FontSize, Word2FontStyle, SDateD1Left, SDateD1Top, SDateD1Width, SDateD2Left, SDateD2Top, SDateD2Width, SDateM1Left, SDateM1Top, SDateM1Width, SDateM2Left, SDateM2Top, SDateM2Width, SDateY1Left, SDateY1Top, SDateY1Width, SDateY2Left, SDateY2Top, SDateY2Width, SDateY3Left, SDateY3Top, SDateY3Width, SDateY4Left, SDateY4Top, SDateY4Width, SDateFont, SDateFontSize, SDateFontStyle, PrintMemo, MemoLeft, MemoTop, MemoWidth, MemoFont, MemoFontSize, MemoFontStyle, SecureStyle, SecureChar) VALUES (?, ?, ?, " & Chr(34) & Chr(34) & ", ?, " & Chr(34) & "100000" & Chr(34) & ", ?, " & Chr(34) & AmountLanguage & Chr(34) & ", " & Chr(34) & ImportUrNotes & Chr(34) & ", ?, " & PrintOrientation & ", " & OldRecords.Fields("ChequeWidth").Value & ", " & OldRecords.Fields("ChequeHeight").Value & ", " & OldRecords.Fields("ChequeTop").Value & ", " & OldRecords.Fields("ChequeLeft").Value & ", " & OldRecords.Fields("DateType").Value & ", " & OldRecords.Fields("DateLeft").Value & ", " & OldRecords.Fields("DateTop").Value & ", " & OldRecords.Fields("DateWidth").Value & ", ?, " & OldRecords.Fields("DateFontSize").Value & ", " & OldRecords.Fields("DateFontStyle").Value & ", " & OldRecords.Fields("RecipientLeft").Value & ", " & OldRecords.Fields("RecipientTop").Value & ", " & OldRecords.Fields("RecipientWidth").Value & ", ?, " & OldRecords.Fields("RecipientFontSize").Value & ", " & OldRecords.Fields("RecipientFontStyle").Value & ", " & OldRecords.Fields("AmountLeft").Value & ", " & OldRecords.Fields("AmountTop").Value & ", " & OldRecords.Fields("AmountWidth").Value & ", ?, " & OldRecords.Fields("AmountFontSize").Value & ", " & OldRecords.Fields("AmountFontStyle").Value & ", " & OldRecords.Fields("Word1Left").Value & ", " & OldRecords.Fields("Word1Top").Value & ", " & OldRecords.Fields("Word1Width").Value & ", ?, " & OldRecords.Fields("Word1FontSize").Value & ", " & OldRecords.Fields("Word1FontStyle").Value & ", " & OldRecords.Fields("Word2Left").Value & ", " & OldRecords.Fields("Word2Top").Value & ", " & OldRecords.Fields("Word2Width").Value & ", ?, " & OldRecords.Fields("Word2FontSize").Value & ", " & OldRecords.Fields("Word2FontStyle").Value & ", " & OldRecords.Fields("SDateD1Left").Value & ", " & OldRecords.Fields("SDateD1Top").Value & ", " & OldRecords.Fields("SDateD1Width").Value & ", " & OldRecords.Fields("SDateD2Left").Value & ", " & OldRecords.Fields("SDateD2Top").Value & ", " & OldRecords.Fields("SDateD2Width").Value & ", " & OldRecords.Fields("SDateM1Left").Value & ", " & OldRecords.Fields("SDateM1Top").Value & ", " & OldRecords.Fields("SDateM1Width").Value & ", " & OldRecords.Fields("SDateM2Left").Value & ", " & OldRecords.Fields("SDateM2Top").Value & ", " & OldRecords.Fields("SDateM2Width").Value & ", " & OldRecords.Fields("SDateY1Left").Value & ", " & OldRecords.Fields("SDateY1Top").Value & ", " & OldRecords.Fields("SDateY1Width").Value & ", " & OldRecords.Fields("SDateY2Left").Value & ", " & OldRecords.Fields("SDateY2Top").Value & ", " & OldRecords.Fields("SDateY2Width").Value & ", " & OldRecords.Fields("SDateY3Left").Value & ", " & OldRecords.Fields("SDateY3Top").Value & ", " & OldRecords.Fields("SDateY3Width").Value & ", " & OldRecords.Fields("SDateY4Left").Value & ", " & OldRecords.Fields("SDateY4Top").Value & ", " & OldRecords.Fields("SDateY4Width").Value & ", ?, " & OldRecords.Fields("SDateFontSize").Value & ", " & OldRecords.Fields("SDateFontStyle").Value & ", " & "FALSE" & ", " & "240" & ", " & "3675" & ", " & "6045" & ", " & Chr(34) & "Arial" & Chr(34) & ", " & "10" & ", " & "0" & ", " & "0" & ", " & Chr(34) & "*" & Chr(34) & ")", OldRecords.Fields("BankName").Value, OldRecords.Fields("BankCode").Value, OldRecords.Fields("AccNo").Value, OldRecords.Fields("BankAdd").Value, OldRecords.Fields("Notes").Value, OldRecords.Fields("PrinterName").Value, OldRecords.Fields("DateFont").Value, OldRecords.Fields("RecipientFont").Value, OldRecords.Fields("AmountFont").Value, OldRecords.Fields("Word1Font").Value, OldRecords.Fields("Word2Font").Value, OldRecords.Fields("SDateFont").Value)
+                    OldRecords.MoveNext()
                     TmpCnt += 1
                 End While
                 ChequeDB.CommitTrans()
@@ -596,7 +596,7 @@ Hell:
                 'Check if the banks imported is more than 2
                 If TmpCnt > 2 Then
                     ImportUrNotes = vbCrLf + "- Please note that Trial Version can only view 2 banks' record." + vbCrLf + "Please purchase the Full Version to enable all."
-                    If Not CoDetails.EOF Then
+                    If Not OldRecords.EOF Then
                         ImportUrNotes += vbCrLf + "- Not all bank's record are imported due to new version limitation of 10 banks per license."
                     End If
                 End If
@@ -604,8 +604,8 @@ Hell:
                 Call MsgBox("Total banks record(s) imported: " & TmpCnt & ImportUrNotes, MsgBoxStyle.Exclamation)
 
                 'Close the other database
-                CoDetails.Close()
-                CoDetails = Nothing
+                OldRecords.Close()
+                OldRecords = Nothing
 
                 OldChequeDB.Close()
                 OldChequeDB = Nothing
